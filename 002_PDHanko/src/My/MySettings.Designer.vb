@@ -1,0 +1,94 @@
+Option Strict On
+Option Explicit On
+
+
+Namespace My
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Editors.SettingsDesigner.SettingsSingleFileGenerator", "8.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
+    Partial Friend NotInheritable Class MySettings
+        Inherits System.Configuration.ApplicationSettingsBase
+        
+        Private Shared defaultInstance As MySettings = CType(System.Configuration.ApplicationSettingsBase.Synchronized(New MySettings), MySettings)
+        
+#Region "My.Settings Auto-Save Functionality"
+#If _MyType = "WindowsForms" Then
+        Private Shared addedHandler As Boolean
+
+        Private Shared addedHandlerLockObject As New Object
+
+        <System.Diagnostics.DebuggerNonUserCodeAttribute(), System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)> _
+        Private Shared Sub AutoSaveSettings(ByVal sender As Global.System.Object, ByVal e As Global.System.EventArgs)
+            If My.Application.SaveMySettingsOnExit Then
+                My.Settings.Save()
+            End If
+        End Sub
+#End If
+#End Region
+        
+        Public Shared ReadOnly Property [Default]() As MySettings
+            Get
+                
+#If _MyType = "WindowsForms" Then
+                   If Not addedHandler Then
+                        SyncLock addedHandlerLockObject
+                            If Not addedHandler Then
+                                AddHandler My.Application.Shutdown, AddressOf AutoSaveSettings
+                                addedHandler = True
+                            End If
+                        End SyncLock
+                    End If
+#End If
+                Return defaultInstance
+            End Get
+        End Property
+        
+        <System.Configuration.UserScopedSettingAttribute(),  _
+         System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         System.Configuration.DefaultSettingValueAttribute("True")>  _
+        Public Property RenkeiEnd() As Boolean
+            Get
+                Return CType(Me("RenkeiEnd"),Boolean)
+            End Get
+            Set
+                Me("RenkeiEnd") = value
+            End Set
+        End Property
+        
+        <System.Configuration.UserScopedSettingAttribute(),  _
+         System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         System.Configuration.DefaultSettingValueAttribute("True")>  _
+        Public Property TopMost() As Boolean
+            Get
+                Return CType(Me("TopMost"),Boolean)
+            End Get
+            Set
+                Me("TopMost") = value
+            End Set
+        End Property
+        
+        <System.Configuration.UserScopedSettingAttribute(),  _
+         System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         System.Configuration.DefaultSettingValueAttribute("200, 200")>  _
+        Public Property MainLocation() As System.Drawing.Point
+            Get
+                Return CType(Me("MainLocation"),System.Drawing.Point)
+            End Get
+            Set
+                Me("MainLocation") = value
+            End Set
+        End Property
+        
+        <System.Configuration.UserScopedSettingAttribute(),  _
+         System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         System.Configuration.DefaultSettingValueAttribute("260, 440")>  _
+        Public Property MainSize() As System.Drawing.Size
+            Get
+                Return CType(Me("MainSize"),System.Drawing.Size)
+            End Get
+            Set
+                Me("MainSize") = value
+            End Set
+        End Property
+    End Class
+End Namespace
