@@ -120,10 +120,10 @@ Public Class FUPlaceHikiText
                 .TextStyle.Height = SelectAttr.THeight
             End If
             If SelectAttr.TWidth > 0 Then
-                .TextStyle.Height = SelectAttr.TWidth
+                .TextStyle.Width = SelectAttr.TWidth
             End If
             If SelectAttr.TSpace > 0 Then
-                .TextStyle.Height = SelectAttr.TSpace
+                .TextStyle.CharacterSpacing = SelectAttr.TSpace
             End If
             .TextStyle.Justification = just
         End With
@@ -194,20 +194,20 @@ Public Class FUPlaceHikiText
                 Level = MSApp.ActiveDesignFile.Levels(SelectAttr.Level)
                 oDEL.Level = Level
                 '色設定
-                If SelectAttr.Color < 0 Then
+                If SelectAttr.DColor < 0 Then
                     oDEL.Color = MSApp.ByLevelColor
                 Else
                     oDEL.Color = SelectAttr.DColor
                 End If
                 '種類設定
-                If SelectAttr.LStyle.Length = 0 Then
+                If SelectAttr.DLStyle.Length = 0 Then
                     'レベルでみる
                     oDEL.LineStyle = MSApp.ByLevelLineStyle
                 Else
                     oDEL.LineStyle = MSApp.ActiveDesignFile.LineStyles(SelectAttr.DLStyle)
                 End If
                 '線幅設定
-                If SelectAttr.Weight < 0 Then
+                If SelectAttr.DWeight < 0 Then
                     'レベルでみる
                     oDEL.LineWeight = MSApp.ByLevelLineWeight
                 Else

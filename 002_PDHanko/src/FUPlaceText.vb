@@ -104,10 +104,10 @@ Public Class FUPlaceText
                 .TextStyle.Height = SelectAttr.THeight
             End If
             If SelectAttr.TWidth > 0 Then
-                .TextStyle.Height = SelectAttr.TWidth
+                .TextStyle.Width = SelectAttr.TWidth
             End If
             If SelectAttr.TSpace > 0 Then
-                .TextStyle.Height = SelectAttr.TSpace
+                .TextStyle.CharacterSpacing = SelectAttr.TSpace
             End If
         End With
 
@@ -150,10 +150,10 @@ Public Class FUPlaceText
                 .TextStyle.Height = SelectAttr.THeight
             End If
             If SelectAttr.TWidth > 0 Then
-                .TextStyle.Height = SelectAttr.TWidth
+                .TextStyle.Width = SelectAttr.TWidth
             End If
             If SelectAttr.TSpace > 0 Then
-                .TextStyle.Height = SelectAttr.TSpace
+                .TextStyle.CharacterSpacing = SelectAttr.TSpace
             End If
         End With
         '指定があれば角度を再設定する

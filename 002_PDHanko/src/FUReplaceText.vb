@@ -106,7 +106,7 @@ Public Class FUReplaceText
 				End If
 
 				If SelectAttr.TSpace > 0 Then
-					NewTextElement.TextStyle.Height = SelectAttr.TSpace
+					NewTextElement.TextStyle.CharacterSpacing = SelectAttr.TSpace
 				End If
 
 			End If
@@ -143,7 +143,7 @@ Public Class FUReplaceText
 				End If
 
 				If SelectAttr.TSpace > 0 Then
-					NewTextElement.TextStyle.Height = SelectAttr.TSpace
+					NewTextElement.TextStyle.CharacterSpacing = SelectAttr.TSpace
 				End If
 
                 MSApp.ActiveModelReference.AddElement(NewTextElement)
@@ -204,7 +204,7 @@ Public Class FUReplaceText
         MSApp.CommandState.StartDefaultCommand()
     End Sub
 
-    Public Sub Start()
+    Public Sub Start() Implements MicroStationDGN.ILocateCommandEvents.Start
 
         MSApp.ShowCommand("文字置換")
         MSApp.ShowPrompt("文字図形を選択してください")

@@ -813,7 +813,7 @@ Public Class Main
         End Try
     End Sub
 
-    Public Sub MSApp_Unload(ByVal DGNName As String)
+    Public Sub MSApp_Unload(ByVal DGNName As String) Handles MSApp.Unload
         Call SaveCategory()
         Call WriteSettings()
         Me.Size = My.Settings.MainSize

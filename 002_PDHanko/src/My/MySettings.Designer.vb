@@ -92,3 +92,16 @@ Namespace My
         End Property
     End Class
 End Namespace
+
+Namespace My
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module MySettingsProperty
+
+        Friend ReadOnly Property Settings() As Global.PD_Hanko.My.MySettings
+            Get
+                Return Global.PD_Hanko.My.MySettings.Default
+            End Get
+        End Property
+    End Module
+End Namespace
