@@ -13,7 +13,7 @@ using System.Reflection;
 [assembly: System.Reflection.AssemblyCompanyAttribute("Interop.MicroStationDGN")]
 [assembly: System.Reflection.AssemblyConfigurationAttribute("Debug")]
 [assembly: System.Reflection.AssemblyFileVersionAttribute("1.0.0.0")]
-[assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+24c6297eb670ae169847e41c0a461bd545190b7b")]
+[assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+f57834345ef8ac31e215df636c93266d52c1049b")]
 [assembly: System.Reflection.AssemblyProductAttribute("Interop.MicroStationDGN")]
 [assembly: System.Reflection.AssemblyTitleAttribute("Interop.MicroStationDGN")]
 [assembly: System.Reflection.AssemblyVersionAttribute("1.0.0.0")]

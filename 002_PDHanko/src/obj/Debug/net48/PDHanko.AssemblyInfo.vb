@@ -15,7 +15,7 @@ Imports System.Reflection
 <Assembly: System.Reflection.AssemblyCompanyAttribute("PDHanko"),  _
  Assembly: System.Reflection.AssemblyConfigurationAttribute("Debug"),  _
  Assembly: System.Reflection.AssemblyFileVersionAttribute("1.0.0.0"),  _
- Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+24c6297eb670ae169847e41c0a461bd545190b7b"),  _
+ Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+f57834345ef8ac31e215df636c93266d52c1049b"),  _
  Assembly: System.Reflection.AssemblyProductAttribute("PDHanko"),  _
  Assembly: System.Reflection.AssemblyTitleAttribute("PDHanko"),  _
  Assembly: System.Reflection.AssemblyVersionAttribute("1.0.0.0"),  _
