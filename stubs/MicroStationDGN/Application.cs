@@ -179,6 +179,7 @@ namespace MicroStationDGN
             ActiveSettings.Color = ByLevelColor;
             ActiveSettings.LineWeight = ByLevelLineWeight;
             view = new View(this);
+            CommandState.LastView = view;
             Visible = true;
         }
 
