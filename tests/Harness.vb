@@ -18,10 +18,19 @@ Public Class Harness
         Else
             File.WriteAllText(SettingsFile, settingsXml, Text.Encoding.GetEncoding("Shift-JIS"))
         End If
+        PD_Hanko.My.MySettings.Default.Reset()
         Environment.SetEnvironmentVariable(MicroStationDGN.Application.DesignFileVariable, DesignFile)
         Form = New PD_Hanko.Main
         Form.Show()
     End Sub
+
+    ''' <summary>A settings.xml holding one category per name, with the given level and colour and one keyword each.</summary>
+    Public Shared Function SettingsXml(ByVal ParamArray categories As String()) As String
+        Return "<?xml version=""1.0"" encoding=""Shift_JIS""?><root>" & String.Concat(categories.Select(Function(c) _
+            "<category><name>" & c & "</name><keyword><item>" & c & "1</item><item>" & c & "2</item></keyword><attribute>" &
+            "<level>Text</level><color>" & c.Length & "</color><lstyle/><weight/><tstyle>Small</tstyle><font/><theight/><twidth/><tspace/>" &
+            "<angle/><dlevel/><dcolor/><dlstyle/><dweight/></attribute></category>")) & "</root>"
+    End Function
 
     Public Shared ReadOnly Property SettingsFile As String
         Get
@@ -51,15 +60,15 @@ Public Class Harness
         Form.lvKeyword.Items(index).Selected = True
     End Sub
 
-    ''' <summary>Answers the next message box with its first button, as a user's click does.</summary>
+    ''' <summary>Answers the next message box with OK, as a user's click does.</summary>
     Public Shared Sub AnswerNextMessageBox(ByVal log As List(Of String))
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
                                    If f.Modal Then
-                                       log.Add(String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                       log.Add(f.Text)
                                        t.Dispose()
-                                       f.Controls.OfType(Of Button)().First().PerformClick()
+                                       f.Controls.OfType(Of Button)().OrderBy(Function(b) b.DialogResult <> DialogResult.OK).First().PerformClick()
                                        Exit For
                                    End If
                                Next
@@ -69,6 +78,7 @@ Public Class Harness
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Form.Dispose()
+        File.WriteAllBytes(SettingsFile, Settings)
         App.Quit()
         File.Delete(DesignFile)
     End Sub

@@ -645,6 +645,22 @@ Public Class Main
 
         cboLStyle.Text = AttrArray(catIndex).LStyle
         cboMStyle.Text = AttrArray(catIndex).TStyle
+        cboFont.Text = AttrArray(catIndex).Font
+        If AttrArray(catIndex).THeight < 0 Then
+            txtTHeight.Text = ""
+        Else
+            txtTHeight.Text = AttrArray(catIndex).THeight.ToString
+        End If
+        If AttrArray(catIndex).TWidth < 0 Then
+            txtTWidth.Text = ""
+        Else
+            txtTWidth.Text = AttrArray(catIndex).TWidth.ToString
+        End If
+        If AttrArray(catIndex).TSpace < 0 Then
+            txtTInterval.Text = ""
+        Else
+            txtTInterval.Text = AttrArray(catIndex).TSpace.ToString
+        End If
 
         cboDLevel.Text = AttrArray(catIndex).DLevel
         cboDLStyle.Text = AttrArray(catIndex).DLStyle
@@ -740,6 +756,8 @@ Public Class Main
 
     Private Sub cboCategory_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboCategory.SelectedIndexChanged
         MSApp.CommandState.StartDefaultCommand()
+        ' Removing the selected category clears the selection first, and there is nothing to show.
+        If cboCategory.SelectedIndex < 0 Then Exit Sub
         ' Order matters here. The controls still show the previous category, so they are saved
         ' into the old CategoryIndex first. Only then is the new category loaded and CategoryIndex
         ' moved to it. Swapping these steps would write the old values into the new slot.
