@@ -49,6 +49,13 @@ Public Class Harness
         App.CommandState.LastView.DataPoint(New Point3d With {.X = x, .Y = y})
     End Sub
 
+    ''' <summary>Moves the mouse in the stand-in's view to X, Y and returns the first element the command previews there.</summary>
+    Public Function Preview(ByVal x As Double, ByVal y As Double) As Element
+        Dim view = App.CommandState.LastView
+        view.GetType().GetMethod("MoveTo", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(view, {New Point3d With {.X = x, .Y = y}})
+        Return DirectCast(view.GetType().GetField("Temporary", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(view), List(Of Element))(0)
+    End Function
+
     ''' <summary>The model as the stand-in wrote it to the design file.</summary>
     Public Function Model() As List(Of XElement)
         Return XDocument.Load(DesignFile).Root.Element("model").Elements().ToList()

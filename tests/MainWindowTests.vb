@@ -13,13 +13,15 @@ Public Class MainWindowTests
             Assert.Equal({"bb1", "bb2"}, Keywords(h))
             Assert.Equal("2", h.Form.cboColor.Text)
             h.Form.cboColor.Text = "9"
+            h.Form.cboFont.Text = "Gothic"
+            h.Form.txtTHeight.Text = "5"
             h.Form.lvKeyword.Items(0).Remove()
             h.Form.cboCategory.SelectedIndex = 0
             Assert.Equal({"a1", "a2"}, Keywords(h))
-            Assert.Equal("1", h.Form.cboColor.Text)
+            Assert.Equal({"1", "", ""}, {h.Form.cboColor.Text, h.Form.cboFont.Text, h.Form.txtTHeight.Text})
             h.Form.cboCategory.SelectedIndex = 1
             Assert.Equal({"bb2"}, Keywords(h))
-            Assert.Equal("9", h.Form.cboColor.Text)
+            Assert.Equal({"9", "Gothic", "5"}, {h.Form.cboColor.Text, h.Form.cboFont.Text, h.Form.txtTHeight.Text})
         End Using
     End Sub
 
@@ -101,6 +103,14 @@ Public Class MainWindowTests
     <Fact>
     Public Sub J11_ApplyButtonSetsTheActiveSettings()
         Using h As New Harness(Harness.SettingsXml("a"))
+            ' Without a level nothing is applied, and a warning is shown.
+            Dim log As New List(Of String)
+            h.Form.cboLevel.Text = ""
+            Harness.AnswerNextMessageBox(log)
+            h.Form.tsiAttrActive.PerformClick()
+            Assert.Single(log)
+            Assert.Equal("Default", h.App.ActiveSettings.Level.Name)
+            h.Form.cboLevel.Text = "Text"
             h.Form.cboMStyle.Text = "Large"
             h.Form.cboWeight.Text = "3"
             h.Form.cboFont.Text = "Standard"

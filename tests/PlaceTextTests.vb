@@ -109,6 +109,19 @@ Public Class PlaceTextTests
             Assert.Equal({"Gothic", "7", "4", "2"}, {text.@font, text.@height, text.@width, text.@spacing})
             Dim small = h.App.ActiveDesignFile.TextStyles("Small")
             Assert.Equal({3.0, 2.5, 0.5}, {small.Height, small.Width, small.CharacterSpacing})
+
+            ' With no height set, the style's height stays, in the preview and with a leader alike.
+            h.Form.txtTHeight.Text = ""
+            h.Choose(0)
+            Dim preview As MicroStationDGN.TextElement = h.Preview(60, 60)
+            Assert.Equal({3.0, 4.0, 2.0}, {preview.TextStyle.Height, preview.TextStyle.Width, preview.TextStyle.CharacterSpacing})
+            h.Form.chkLine.Checked = True
+            h.Choose(0)
+            h.Click(20, 20)
+            h.Click(40, 40)
+            h.Click(50, 40)
+            text = h.Model()(6)
+            Assert.Equal({"text", "3", "4", "2"}, {text.Name.LocalName, text.@height, text.@width, text.@spacing})
         End Using
     End Sub
 

@@ -26,16 +26,17 @@ Public Class ReplaceTextTests
             h.Click(15, 61)
             Assert.Equal({"確認済"}, h.Model()(1).Elements("line").Select(Function(l) l.Value))
 
+            h.Form.txtTInterval.Text = "2"
             h.Form.chkChangeAttr.Checked = True
             h.Choose(0)
             h.Click(15, 81)
             Dim text = h.Model()(0)
-            Assert.Equal({"確認済", "Text", "5", "Large", "6"}, {text.@text, text.@level, text.@color, text.@style, text.@height})
+            Assert.Equal({"確認済", "Text", "5", "Large", "6", "2"}, {text.@text, text.@level, text.@color, text.@style, text.@height, text.@spacing})
 
             h.Click(11, 61)
             Dim model = h.Model()
             Assert.Equal({"text", "line", "dimension", "text"}, model.Select(Function(e) e.Name.LocalName))
-            Assert.Equal({"確認済", "10", "60", "Text", "Large"}, {model(3).@text, model(3).@x, model(3).@y, model(3).@level, model(3).@style})
+            Assert.Equal({"確認済", "10", "60", "Text", "Large", "6", "2"}, {model(3).@text, model(3).@x, model(3).@y, model(3).@level, model(3).@style, model(3).@height, model(3).@spacing})
 
             Dim before = model(1).ToString()
             h.Click(50, 20)

@@ -121,10 +121,11 @@ Public Class Main
     Private Sub btnNewCategory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNewCategory.Click
         Dim CatName As String = String.Empty
 
-        ' The form is top-most, so this is cleared to keep the InputBox from opening behind it.
+        ' The form may be top-most, so this is cleared to keep the InputBox from opening behind it,
+        ' and the user's choice is restored afterwards.
         Me.TopMost = False
         CatName = InputBox("カテゴリ名を入力してください", "新規入力")
-        Me.TopMost = True
+        Me.TopMost = cmiTopMost.Checked
 
         ' InputBox also returns an empty string on Cancel, so both leave the categories unchanged.
         If CatName.Length = 0 Then Exit Sub
@@ -175,7 +176,7 @@ Public Class Main
 
         Me.TopMost = False
         CatName = InputBox("新しいカテゴリ名を入力してください", "カテゴリ名変更", cboCategory.Text)
-        Me.TopMost = True
+        Me.TopMost = cmiTopMost.Checked
 
         If CatName.Length = 0 Then Exit Sub
 
@@ -231,7 +232,7 @@ Public Class Main
         Dim i As System.Windows.Forms.ListViewItem
 
         ' A category keeps at least one keyword.
-        If lvKeyword.Items.Count = 1 Then
+        If lvKeyword.Items.Count = 1 Or lvKeyword.SelectedItems.Count = lvKeyword.Items.Count Then
             MessageBox.Show("キーワードはこれ以上削除できません", "注意", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             Exit Sub
         End If
@@ -492,7 +493,7 @@ Public Class Main
         r.XmlResolver = Nothing
 
         If System.IO.File.Exists(System.IO.Path.Combine(My.Application.Info.DirectoryPath, SETTINGS_FILE)) = False Then
-            System.IO.File.Create(System.IO.Path.Combine(My.Application.Info.DirectoryPath, SETTINGS_FILE))
+            System.IO.File.WriteAllText(System.IO.Path.Combine(My.Application.Info.DirectoryPath, SETTINGS_FILE), "<?xml version=""1.0"" encoding=""Shift_JIS""?><root />")
         End If
         'ファイルを開く
         r.Load(System.IO.Path.Combine(My.Application.Info.DirectoryPath, SETTINGS_FILE))
@@ -853,9 +854,20 @@ Public Class Main
     ''' <summary>
     ''' Copies the category to the CAD program's active settings. A negative colour or weight, or an
     ''' empty line style, falls back to ByLevel. Font, height, width and spacing are applied only
-    ''' when set, and a height, width or spacing of 0 counts as unset.
+    ''' when set, and a height, width or spacing of 0 counts as unset. Like StartHanko, it requires
+    ''' a level and a text style.
     ''' </summary>
     Private Sub tsiAttrActive_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsiAttrActive.Click
+        If cboLevel.Text.Length = 0 Then
+            MessageBox.Show("このカテゴリのレイヤを指定してください", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
+
+        If cboMStyle.Text.Length = 0 Then
+            MessageBox.Show("このカテゴリの文字スタイルを指定してください", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
+
         If SaveOKFlag Then Call SaveCategory()
 
         Dim level As MicroStationDGN.Level
