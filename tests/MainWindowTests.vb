@@ -77,6 +77,7 @@ Public Class MainWindowTests
         Using h As New Harness(Harness.SettingsXml("a"))
             h.Form.cboColor.Text = ""
             h.Form.txtTHeight.Text = "5"
+            h.Form.txtTInterval.Text = "0.5"
             h.Form.cboDLStyle.Text = "Dashed"
             h.Form.cboDColor.Text = "4"
             h.Form.btnSetAngle330.PerformClick()
@@ -84,8 +85,8 @@ Public Class MainWindowTests
             written = File.ReadAllText(Harness.SettingsFile, Text.Encoding.GetEncoding("Shift-JIS"))
         End Using
         Dim attribute = XDocument.Parse(written).Root.Element("category").Element("attribute")
-        Assert.Equal({"Text", "", "5", "", "330", "4", "Dashed"},
-                     {"level", "color", "theight", "twidth", "angle", "dcolor", "dlstyle"}.Select(Function(n) attribute.Element(n).Value))
+        Assert.Equal({"Text", "", "5", "", "0.5", "330", "4", "Dashed"},
+                     {"level", "color", "theight", "twidth", "tspace", "angle", "dcolor", "dlstyle"}.Select(Function(n) attribute.Element(n).Value))
         Using h As New Harness(written)
             Assert.Equal({"Text", "", "5", "", "4", "Dashed"},
                          {h.Form.cboLevel.Text, h.Form.cboColor.Text, h.Form.txtTHeight.Text, h.Form.cboWeight.Text, h.Form.cboDColor.Text, h.Form.cboDLStyle.Text})

@@ -725,19 +725,19 @@ Public Class Main
         If txtTHeight.Text.Length = 0 Then
             AttrArray(CategoryIndex).THeight = -1
         Else
-            ' CInt rounds a tie to the even integer: "2.5" gives 2 and "3.5" gives 4. Non-numeric
+            ' CSng keeps a fraction such as "2.5", as ReadSettings does. Non-numeric
             ' text throws InvalidCastException.
-            AttrArray(CategoryIndex).THeight = CInt(txtTHeight.Text)
+            AttrArray(CategoryIndex).THeight = CSng(txtTHeight.Text)
         End If
         If txtTWidth.Text.Length = 0 Then
             AttrArray(CategoryIndex).TWidth = -1
         Else
-            AttrArray(CategoryIndex).TWidth = CInt(txtTWidth.Text)
+            AttrArray(CategoryIndex).TWidth = CSng(txtTWidth.Text)
         End If
         If txtTInterval.Text.Length = 0 Then
             AttrArray(CategoryIndex).TSpace = -1
         Else
-            AttrArray(CategoryIndex).TSpace = CInt(txtTInterval.Text)
+            AttrArray(CategoryIndex).TSpace = CSng(txtTInterval.Text)
         End If
         AttrArray(CategoryIndex).Angle = Decimal.ToInt32(nudAngle.Value)
 
