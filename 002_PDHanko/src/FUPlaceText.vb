@@ -111,13 +111,8 @@ Public Class FUPlaceText
             End If
         End With
 
-        Dim TmpText As Element
-        With DynaText
-            TmpText = DynaText
-        End With
-
         'アクティブモデルに追加
-        MSApp.ActiveModelReference.AddElement(TmpText)
+        MSApp.ActiveModelReference.AddElement(DynaText)
 
         'View()でのRedrawに修正
         View.Redraw()
