@@ -472,7 +472,7 @@ Public Class Main
 
         Finally
             ' 開いたストリームは忘れずに閉じる
-            If Not sr Is Nothing Then CType(sr, IDisposable).Dispose()
+            If Not sr Is Nothing Then sr.Dispose()
         End Try
     End Sub
 
@@ -923,7 +923,7 @@ Public Class Main
         nudAngle.Value = 45
     End Sub
 
-    Private Sub btnSetAngle90_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetAngle90.Click
+    Private Sub btnSetAngle90_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetAngle90.Click
         nudAngle.Value = 90
     End Sub
 
