@@ -66,7 +66,7 @@ Public Class FUPlaceHikiText
     '------------------------------------------------------------------------
 
     Private Sub InputText()
-        Dim iDEL As LineElement
+        Dim iLine As LineElement
 
         Dim iText As TextElement
         Dim iPoint As Point3d
@@ -149,9 +149,9 @@ Public Class FUPlaceHikiText
         MSApp.ActiveModelReference.AddElement(iText)
 
         'Line描画
-        iDEL = MSApp.CreateLineElement1(oDEL, m_atPoints)
-        MSApp.ActiveModelReference.AddElement(iDEL)
-        iDEL.Redraw()
+        iLine = MSApp.CreateLineElement1(oDEL, m_atPoints)
+        MSApp.ActiveModelReference.AddElement(iLine)
+        iLine.Redraw()
     End Sub
 
     '------------------------------------------------------------------------
@@ -247,13 +247,13 @@ Public Class FUPlaceHikiText
     Public Sub Dynamics(ByRef Point As Point3d, ByVal View As View, ByVal DrawMode As MsdDrawingMode) Implements IPrimitiveCommandEvents.Dynamics
         ' A preview leader from the first click to the cursor is drawn only while one point is
         ' stored. It is never added to the model.
-        Dim m_iDEL As DimensionElement
+        Dim iDEL As DimensionElement
         If m_nPoints = 1 Then
             m_atPoints(1) = Point
-            m_iDEL = MSApp.CreateDimensionElement1(Nothing, MSApp.Matrix3dIdentity, MsdDimType.msdDimTypeNote, Nothing)
-            m_iDEL.AddReferencePoint(MSApp.ActiveModelReference, m_atPoints(0))
-            m_iDEL.AddReferencePoint(MSApp.ActiveModelReference, m_atPoints(1))
-            m_iDEL.Redraw(DrawMode)
+            iDEL = MSApp.CreateDimensionElement1(Nothing, MSApp.Matrix3dIdentity, MsdDimType.msdDimTypeNote, Nothing)
+            iDEL.AddReferencePoint(MSApp.ActiveModelReference, m_atPoints(0))
+            iDEL.AddReferencePoint(MSApp.ActiveModelReference, m_atPoints(1))
+            iDEL.Redraw(DrawMode)
         End If
 
 
