@@ -773,6 +773,23 @@ Public Class Main
     End Sub
 
     ''' <summary>
+    ''' Warns and returns False when the category has no level or no text style, which placing and
+    ''' applying attributes both need.
+    ''' </summary>
+    Private Function HasLevelAndTStyle() As Boolean
+        If cboLevel.Text.Length = 0 Then
+            MessageBox.Show("このカテゴリのレイヤを指定してください", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return False
+        End If
+
+        If cboMStyle.Text.Length = 0 Then
+            MessageBox.Show("このカテゴリの文字スタイルを指定してください", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return False
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
     ''' Requires a level and a text style. SaveCategory runs first so the attributes handed to the
     ''' command match the controls.
     ''' </summary>
@@ -780,15 +797,7 @@ Public Class Main
 
         Try
 
-            If cboLevel.Text.Length = 0 Then
-                MessageBox.Show("このカテゴリのレイヤを指定してください", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                Exit Sub
-            End If
-
-            If cboMStyle.Text.Length = 0 Then
-                MessageBox.Show("このカテゴリの文字スタイルを指定してください", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                Exit Sub
-            End If
+            If Not HasLevelAndTStyle() Then Exit Sub
 
             Call SaveCategory()
 
@@ -858,15 +867,7 @@ Public Class Main
     ''' a level and a text style.
     ''' </summary>
     Private Sub tsiAttrActive_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsiAttrActive.Click
-        If cboLevel.Text.Length = 0 Then
-            MessageBox.Show("このカテゴリのレイヤを指定してください", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            Exit Sub
-        End If
-
-        If cboMStyle.Text.Length = 0 Then
-            MessageBox.Show("このカテゴリの文字スタイルを指定してください", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            Exit Sub
-        End If
+        If Not HasLevelAndTStyle() Then Exit Sub
 
         If SaveOKFlag Then Call SaveCategory()
 
